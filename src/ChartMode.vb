@@ -113,17 +113,18 @@ Module ChartMode
             Angle(0) = Angle(1)
             Angle(Form1.NrIgnPointsMap1.Value + 1) = Angle(Form1.NrIgnPointsMap1.Value)
 
-            ' DataBindXY replaces the series' points, so Rpm and Angle can be reused for the next
-            ' series.
+            ' DataBindXY replaces the series' points; Rpm and Angle are sized anew for each map's
+            ' own point count.
             Form1.Chart1.Series("Map #1").Points.DataBindXY(Rpm, Angle)
 
+            ReDim Rpm(Form1.NrIgnPointsMap2.Value + 1), Angle(Form1.NrIgnPointsMap2.Value + 1)
             CurMap = Form1.Ign2Rpm
-            For i = 1 To Form1.NrIgnPointsMap1.Value
+            For i = 1 To Form1.NrIgnPointsMap2.Value
                 Numeric_X = CurMap.Rpm(i)
                 Rpm(i) = Numeric_X.Value
             Next
             Rpm(0) = 0
-            Rpm(Form1.NrIgnPointsMap1.Value + 1) = RpmMaxChart + 500
+            Rpm(Form1.NrIgnPointsMap2.Value + 1) = RpmMaxChart + 500
 
             With Form1.Chart1.ChartAreas(0)
                 .AxisX.Minimum = 0
@@ -132,12 +133,12 @@ Module ChartMode
 
 
             CurMap = Form1.Ign2Angle
-            For i = 1 To Form1.NrIgnPointsMap1.Value
+            For i = 1 To Form1.NrIgnPointsMap2.Value
                 Numeric_X = CurMap.Angle(i)
                 Angle(i) = Numeric_X.Value
             Next
             Angle(0) = Angle(1)
-            Angle(Form1.NrIgnPointsMap1.Value + 1) = Angle(Form1.NrIgnPointsMap1.Value)
+            Angle(Form1.NrIgnPointsMap2.Value + 1) = Angle(Form1.NrIgnPointsMap2.Value)
 
             Form1.Chart1.Series("Map #2").Points.DataBindXY(Rpm, Angle)
             '==========================================================================
@@ -160,12 +161,12 @@ Module ChartMode
             End If
 
             CurMap = Form1.Ign2Rpm
-            For i = 1 To Form1.NrIgnPointsMap1.Value
+            For i = 1 To Form1.NrIgnPointsMap2.Value
                 Numeric_X = CurMap.Rpm(i)
                 Rpm(i) = Numeric_X.Value
             Next
             Rpm(0) = 0
-            Rpm(Form1.NrIgnPointsMap1.Value + 1) = RpmMaxChart + 500
+            Rpm(Form1.NrIgnPointsMap2.Value + 1) = RpmMaxChart + 500
 
             With Form1.Chart2.ChartAreas(0)
                 .AxisX.Minimum = 0
@@ -173,15 +174,16 @@ Module ChartMode
             End With
 
             CurMap = Form1.Ign2Angle
-            For i = 1 To Form1.NrIgnPointsMap1.Value
+            For i = 1 To Form1.NrIgnPointsMap2.Value
                 Numeric_X = CurMap.Angle(i)
                 Angle(i) = Numeric_X.Value
             Next
             Angle(0) = Angle(1)
-            Angle(Form1.NrIgnPointsMap1.Value + 1) = Angle(Form1.NrIgnPointsMap1.Value)
+            Angle(Form1.NrIgnPointsMap2.Value + 1) = Angle(Form1.NrIgnPointsMap2.Value)
 
             Form1.Chart2.Series("Map #2").Points.DataBindXY(Rpm, Angle)
 
+            ReDim Rpm(Form1.NrIgnPointsMap1.Value + 1), Angle(Form1.NrIgnPointsMap1.Value + 1)
             CurMap = Form1.Ign1Rpm
             For i = 1 To Form1.NrIgnPointsMap1.Value
                 Numeric_X = CurMap.Rpm(i)

@@ -332,6 +332,7 @@ Partial Public Class Form1
                     For idx = 0 To 2047
                         tempAvrEepByte(idx) = dataArray(idx)
                     Next idx
+                    ConvertAvrStringToEepData(dataString)
 
                     verifyOk = True
                     For idx = 0 To dataArraySize - 1
@@ -583,14 +584,6 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ButtonTestPvClose_Click(ByVal sender As Object, ByVal e As EventArgs)
-
-        FormPvClose.Show()
-    End Sub
-    Private Sub ButtonTestPvOpen_Click(ByVal sender As Object, ByVal e As EventArgs)
-        FormPvOpen.Show()
-    End Sub
-
     '--------------------------------
     ' Change # ign setup points for MAP 1
     '--------------------------------
@@ -621,7 +614,7 @@ Partial Public Class Form1
     '--------------------------------
     ' Change # ign setup points for MAP 2
     '--------------------------------
-    Private Sub NrIgnPointsMap2_ValueChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NrIgnPointsMap2_ValueChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NrIgnPointsMap2.ValueChanged
         Dim max As Integer = Convert.ToInt32(NrIgnPointsMap2.Value + 1)
         Dim i As Integer
         For i = NrOfControls + 1 To max Step -1
@@ -648,7 +641,7 @@ Partial Public Class Form1
         MapControlMod.AngleLineCopy(Ign1Angle, Ign2Angle, NrOfControls)
     End Sub
 
-    Private Sub CopyMap2ToMap2_Click_1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CopyMap2ToMap2_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles CopyMap2ToMap1.Click
         ' rpm
         MapControlMod.RpmLineCopy(Ign2Rpm, Ign1Rpm, NrOfControls)
         ' number of points
@@ -664,11 +657,11 @@ Partial Public Class Form1
         MapControlMod.AngleLineDec(Ign1Angle, NrOfControls, 0)
     End Sub
 
-    Private Sub ButtonIgn2Plus_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonIgn2Plus_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonIgn2Plus.Click
         MapControlMod.AngleLineInc(Ign2Angle, NrOfControls, 85)
     End Sub
 
-    Private Sub ButtonIgn2Minus_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonIgn2Minus_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonIgn2Minus.Click
         MapControlMod.AngleLineDec(Ign2Angle, NrOfControls, 0)
     End Sub
 
@@ -706,7 +699,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Gpo2Invert_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Gpo2Invert_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Gpo2Invert.CheckedChanged
         ' normal ON/OFF text
         If Gpo2Invert.Checked = False Then
             PanelGpo2Left.BackColor = Color.SkyBlue
@@ -823,7 +816,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub PageSetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PageSetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PageSetupToolStripMenuItem.Click
 
         ' Settings are recreated on every call, so earlier page setup choices are discarded.
         ' Orientation is fixed to landscape to match printExecute.
@@ -833,35 +826,35 @@ Partial Public Class Form1
         pageSetupDialog1.ShowDialog()
     End Sub
 
-    Private Sub PrintIgnitionMap1ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PrintIgnitionMap1ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintIgnitionMap1ToolStripMenuItem.Click
         TabControl.SelectedTab = TabIgnMap1
         printExecute()
     End Sub
 
-    Private Sub PrintIgnitionMap2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PrintIgnitionMap2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintIgnitionMap2ToolStripMenuItem.Click
         TabControl.SelectedTab = TabIgnMap2
         printExecute()
     End Sub
 
-    Private Sub PrintMiscToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PrintMiscToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintMiscToolStripMenuItem.Click
         TabControl.SelectedTab = Misc
         printExecute()
     End Sub
 
 #End Region
 
-    Private Sub CheckBoxCompareWithMap2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBoxCompareWithMap2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxCompareWithMap2.CheckedChanged
         EnableDisableChartLine()
     End Sub
 
-    Private Sub CheckBoxCompareWithMap1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBoxCompareWithMap1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxCompareWithMap1.CheckedChanged
         EnableDisableChartLine()
     End Sub
 
     '--------------------------------
     '   MISC
     '--------------------------------
-    Private Sub TriggerMode_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TriggerMode_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TriggerMode.ValueChanged
         ' Trigger mode 1 disables the whole kick-back group. Any other value enables it.
         If TriggerMode.Value = 1 Then
             GroupBoxKickback.Enabled = False
