@@ -16,7 +16,7 @@ Partial Class FormDescription
         Me.Label1.AutoSize = True
         Me.Label1.Location = New System.Drawing.Point(12, 12)
         Me.Label1.Name = "Label1"
-        Me.Label1.Text = "Description of the new setting (16 characters at most)"
+        Me.Label1.Text = "Description (16 characters at most)"
         '
         'TextBoxDescription
         '

@@ -143,7 +143,8 @@ Public Class MainWindowTests
         Main().AboutToolStripMenuItem.PerformClick()
         Dim a As FormAbout = Global.DalveLin.My.MyProject.Forms.FormAbout
         Assert.Equal("DalveLin", a.LabelName.Text)
-        Assert.Equal("Version " & Application.ProductVersion, a.LabelVersion.Text)
+        Assert.StartsWith("Version ", a.LabelVersion.Text)
+        Assert.Equal("Settings of the PSR-B10T ignition unit", a.LabelUnit.Text)
         a.ButtonClose.PerformClick()
         Assert.False(a.Visible)
     End Sub

@@ -6,14 +6,11 @@
 Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
     Public Enum ChartDashStyle
-        NotSet
-        Dash
-        Dot
         Solid
+        Dot
     End Enum
 
     Public Enum SeriesChartType
-        Line
         FastLine
     End Enum
 
@@ -122,10 +119,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         End Function
 
         Private Shared Sub DrawGrid(g As Graphics, grid As Grid, xa As Single, ya As Single, xb As Single, yb As Single)
-            If grid.LineDashStyle = ChartDashStyle.NotSet Then Return
             Using pen As New Pen(grid.LineColor)
                 If grid.LineDashStyle = ChartDashStyle.Dot Then pen.DashStyle = DashStyle.Dot
-                If grid.LineDashStyle = ChartDashStyle.Dash Then pen.DashStyle = DashStyle.Dash
                 g.DrawLine(pen, xa, ya, xb, yb)
             End Using
         End Sub
@@ -162,22 +157,6 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Protected Overrides Sub InsertItem(index As Integer, item As T)
             item.Chart = owner
             MyBase.InsertItem(index, item)
-            owner.Invalidate()
-        End Sub
-
-        Protected Overrides Sub SetItem(index As Integer, item As T)
-            item.Chart = owner
-            MyBase.SetItem(index, item)
-            owner.Invalidate()
-        End Sub
-
-        Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index)
-            owner.Invalidate()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
             owner.Invalidate()
         End Sub
     End Class
@@ -284,7 +263,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         Public ReadOnly Property Points As DataPointCollection
-        Public Property ChartType As SeriesChartType = SeriesChartType.Line
+        Public Property ChartType As SeriesChartType = SeriesChartType.FastLine
         Public Property BorderWidth As Integer = 1
         Public Property Color As Color = Color.Empty
 
