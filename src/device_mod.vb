@@ -259,31 +259,31 @@ Module device_mod
         sPosition = GetDataPosition(avrDataString, "04:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
         ' Angles are held in tenths of a degree, so "125" is shown as 12.5.
-        Form1.StaticAngle.Text = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
+        Form1.StaticAngle.Value = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
 
         sPosition = GetDataPosition(avrDataString, "05:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.RevLimit1.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.RevLimit1.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "06:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.RevLimit2.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.RevLimit2.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "07:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.DelayComp.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.DelayComp.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "08:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.IgnitionMap.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.IgnitionMap.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "09:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.NrIgnPointsMap1.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.NrIgnPointsMap1.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "09:", 1)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.NrIgnPointsMap2.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.NrIgnPointsMap2.Value = avrDataString.Substring(sPosition, sLength)
 
         With Form1.Ign1Angle
             For cntItem = 0 To 14
@@ -329,11 +329,11 @@ Module device_mod
         sPosition = GetDataPosition(avrDataString, "0e:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
         ' Advance is also held in tenths and may be negative.
-        Form1.Advance.Text = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
+        Form1.Advance.Value = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
 
         sPosition = GetDataPosition(avrDataString, "0f:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.KillTime.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.KillTime.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "10:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
@@ -347,15 +347,15 @@ Module device_mod
 
         sPosition = GetDataPosition(avrDataString, "12:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.LobeLength.Text = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
+        Form1.LobeLength.Value = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
 
         sPosition = GetDataPosition(avrDataString, "13:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.MinStartingRpm.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.MinStartingRpm.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "14:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.StartingRetard.Text = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
+        Form1.StartingRetard.Value = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
 
         sPosition = GetDataPosition(avrDataString, "15:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
@@ -363,10 +363,10 @@ Module device_mod
 
         sPosition = GetDataPosition(avrDataString, "16:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.Gpo1Rpm1.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.Gpo1Rpm1.Value = avrDataString.Substring(sPosition, sLength)
         sPosition = GetDataPosition(avrDataString, "16:", 1)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.Gpo1Rpm2.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.Gpo1Rpm2.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "17:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
@@ -380,10 +380,10 @@ Module device_mod
 
         sPosition = GetDataPosition(avrDataString, "19:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.Gpo2Rpm1.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.Gpo2Rpm1.Value = avrDataString.Substring(sPosition, sLength)
         sPosition = GetDataPosition(avrDataString, "19:", 1)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.Gpo2Rpm2.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.Gpo2Rpm2.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "1a:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
@@ -391,11 +391,11 @@ Module device_mod
 
         sPosition = GetDataPosition(avrDataString, "1b:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.PulsesPerRev.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.PulsesPerRev.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "1c:", 0)
         sLength = GetDataLength(avrDataString, sPosition)
-        Form1.TriggerMode.Text = avrDataString.Substring(sPosition, sLength)
+        Form1.TriggerMode.Value = avrDataString.Substring(sPosition, sLength)
 
         sPosition = GetDataPosition(avrDataString, "1d:", 0)
         sLength = GetDataLength(avrDataString, sPosition)

@@ -58,6 +58,13 @@ Public Class SettingsTests
         device_mod.avrDataString = saved
         device_mod.ShowDataString()
         AssertFieldsBack(f)
+        ' A second Open in a row must take hold too, with what the new values disable.
+        device_mod.avrDataString = saved.Replace("09: 12 9 ", "09: 6 10 ").Replace("1c: " & f.TriggerMode.Value & " ", "1c: 1 ")
+        device_mod.ShowDataString()
+        Assert.Equal({6D, 10D, 1D}, {f.NrIgnPointsMap1.Value, f.NrIgnPointsMap2.Value, f.TriggerMode.Value})
+        Assert.Equal({True, False, True, False}, {f.Ign1Rpm.Rpm(6).Enabled, f.Ign1Angle.Angle(7).Enabled, f.Ign2Rpm.Rpm(10).Enabled, f.Ign2Angle.Angle(11).Enabled})
+        Assert.False(f.GroupBoxKickback.Enabled)
+        f.TriggerMode.Value = 0
     End Sub
 
     <Fact>
