@@ -34,6 +34,16 @@ Public Class UnitLinkTests
         Assert.Equal("Unit A".PadRight(16), f.LabelDescription.Text)
         SettingsTests.AssertFieldsBack(f)
         Assert.Equal(12, f.Chart1.Series("Map #1").Points.Count - 2)
+        ' A cell that keeps a wrong value must fail the verify.
+        Dim spoil As EventHandler = Sub()
+                                        If f.LabelProgram.Text <> "verifying" Then Exit Sub
+                                        AVRcommand_mod.AVR_SetAddress(16 + 5)
+                                        AVRcommand_mod.AVR_WriteEeprom(device_mod.dataArray(5) Xor 1)
+                                    End Sub
+        AddHandler f.LabelProgram.TextChanged, spoil
+        f.ButtonProgram.PerformClick()
+        RemoveHandler f.LabelProgram.TextChanged, spoil
+        Assert.Equal("error", f.LabelProgram.Text)
     End Sub
 
     <Fact>
