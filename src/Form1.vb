@@ -641,7 +641,7 @@ Partial Public Class Form1
         MapControlMod.AngleLineCopy(Ign1Angle, Ign2Angle, NrOfControls)
     End Sub
 
-    Private Sub CopyMap2ToMap2_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles CopyMap2ToMap1.Click
+    Private Sub CopyMap2ToMap1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CopyMap2ToMap1.Click
         ' rpm
         MapControlMod.RpmLineCopy(Ign2Rpm, Ign1Rpm, NrOfControls)
         ' number of points
