@@ -57,8 +57,7 @@ Module ChartMode
     End Sub
 
     Public Sub DrawIgnChart()
-        Dim CurMap As ClassDrawIgnMap
-        Dim Numeric_X As NumericUpDown
+        Dim LastPoint As NumericUpDown
         ' Upper bound N+1 gives N+2 slots: index 0 anchors the line at 0 rpm, 1..N hold the map
         ' points, and N+1 carries the last angle out to the right edge.
         Dim Angle(Form1.NrIgnPointsMap1.Value + 1) As Decimal
@@ -69,28 +68,24 @@ Module ChartMode
         Try
             '==========================================================================
             'Find max Rpm for CHART 1
-            CurMap = Form1.Ign1Rpm
             ' Only the last point is read as the map's highest rpm, so points are expected in
             ' ascending rpm order.
-            Numeric_X = CurMap.Rpm(Form1.NrIgnPointsMap1.Value)
-            If Numeric_X.Value > RpmMaxChart Then
-                RpmMaxChart = Numeric_X.Value
+            LastPoint = Form1.Ign1Rpm.Rpm(Form1.NrIgnPointsMap1.Value)
+            If LastPoint.Value > RpmMaxChart Then
+                RpmMaxChart = LastPoint.Value
             End If
 
             ' The other map widens the axis only while it is overlaid, so a hidden overlay never
             ' stretches the scale.
             If Form1.CheckBoxCompareWithMap2.Checked Then
-                CurMap = Form1.Ign2Rpm
-                Numeric_X = CurMap.Rpm(Form1.NrIgnPointsMap2.Value)
-                If Numeric_X.Value > RpmMaxChart Then
-                    RpmMaxChart = Numeric_X.Value
+                LastPoint = Form1.Ign2Rpm.Rpm(Form1.NrIgnPointsMap2.Value)
+                If LastPoint.Value > RpmMaxChart Then
+                    RpmMaxChart = LastPoint.Value
                 End If
             End If
 
-            CurMap = Form1.Ign1Rpm
             For i = 1 To Form1.NrIgnPointsMap1.Value
-                Numeric_X = CurMap.Rpm(i)
-                Rpm(i) = Numeric_X.Value
+                Rpm(i) = Form1.Ign1Rpm.Rpm(i).Value
             Next
             Rpm(0) = 0
             ' Worked example: with a last point at 6000 rpm the axis runs 0..6500, and the final
@@ -103,10 +98,8 @@ Module ChartMode
                 .AxisX.Maximum = RpmMaxChart + 500
             End With
 
-            CurMap = Form1.Ign1Angle
             For i = 1 To Form1.NrIgnPointsMap1.Value
-                Numeric_X = CurMap.Angle(i)
-                Angle(i) = Numeric_X.Value
+                Angle(i) = Form1.Ign1Angle.Angle(i).Value
             Next
             ' The angle is held flat from 0 rpm up to the first point instead of sloping from
             ' zero.
@@ -118,10 +111,8 @@ Module ChartMode
             Form1.Chart1.Series("Map #1").Points.DataBindXY(Rpm, Angle)
 
             ReDim Rpm(Form1.NrIgnPointsMap2.Value + 1), Angle(Form1.NrIgnPointsMap2.Value + 1)
-            CurMap = Form1.Ign2Rpm
             For i = 1 To Form1.NrIgnPointsMap2.Value
-                Numeric_X = CurMap.Rpm(i)
-                Rpm(i) = Numeric_X.Value
+                Rpm(i) = Form1.Ign2Rpm.Rpm(i).Value
             Next
             Rpm(0) = 0
             Rpm(Form1.NrIgnPointsMap2.Value + 1) = RpmMaxChart + 500
@@ -132,10 +123,8 @@ Module ChartMode
             End With
 
 
-            CurMap = Form1.Ign2Angle
             For i = 1 To Form1.NrIgnPointsMap2.Value
-                Numeric_X = CurMap.Angle(i)
-                Angle(i) = Numeric_X.Value
+                Angle(i) = Form1.Ign2Angle.Angle(i).Value
             Next
             Angle(0) = Angle(1)
             Angle(Form1.NrIgnPointsMap2.Value + 1) = Angle(Form1.NrIgnPointsMap2.Value)
@@ -146,24 +135,20 @@ Module ChartMode
             '==========================================================================
             'Find max Rpm for CHART 2
             RpmMaxChart = 0
-            CurMap = Form1.Ign2Rpm
-            Numeric_X = CurMap.Rpm(Form1.NrIgnPointsMap2.Value)
-            If Numeric_X.Value > RpmMaxChart Then
-                RpmMaxChart = Numeric_X.Value
+            LastPoint = Form1.Ign2Rpm.Rpm(Form1.NrIgnPointsMap2.Value)
+            If LastPoint.Value > RpmMaxChart Then
+                RpmMaxChart = LastPoint.Value
             End If
 
             If Form1.CheckBoxCompareWithMap1.Checked Then
-                CurMap = Form1.Ign1Rpm
-                Numeric_X = CurMap.Rpm(Form1.NrIgnPointsMap1.Value)
-                If Numeric_X.Value > RpmMaxChart Then
-                    RpmMaxChart = Numeric_X.Value
+                LastPoint = Form1.Ign1Rpm.Rpm(Form1.NrIgnPointsMap1.Value)
+                If LastPoint.Value > RpmMaxChart Then
+                    RpmMaxChart = LastPoint.Value
                 End If
             End If
 
-            CurMap = Form1.Ign2Rpm
             For i = 1 To Form1.NrIgnPointsMap2.Value
-                Numeric_X = CurMap.Rpm(i)
-                Rpm(i) = Numeric_X.Value
+                Rpm(i) = Form1.Ign2Rpm.Rpm(i).Value
             Next
             Rpm(0) = 0
             Rpm(Form1.NrIgnPointsMap2.Value + 1) = RpmMaxChart + 500
@@ -173,10 +158,8 @@ Module ChartMode
                 .AxisX.Maximum = RpmMaxChart + 500
             End With
 
-            CurMap = Form1.Ign2Angle
             For i = 1 To Form1.NrIgnPointsMap2.Value
-                Numeric_X = CurMap.Angle(i)
-                Angle(i) = Numeric_X.Value
+                Angle(i) = Form1.Ign2Angle.Angle(i).Value
             Next
             Angle(0) = Angle(1)
             Angle(Form1.NrIgnPointsMap2.Value + 1) = Angle(Form1.NrIgnPointsMap2.Value)
@@ -184,10 +167,8 @@ Module ChartMode
             Form1.Chart2.Series("Map #2").Points.DataBindXY(Rpm, Angle)
 
             ReDim Rpm(Form1.NrIgnPointsMap1.Value + 1), Angle(Form1.NrIgnPointsMap1.Value + 1)
-            CurMap = Form1.Ign1Rpm
             For i = 1 To Form1.NrIgnPointsMap1.Value
-                Numeric_X = CurMap.Rpm(i)
-                Rpm(i) = Numeric_X.Value
+                Rpm(i) = Form1.Ign1Rpm.Rpm(i).Value
             Next
             Rpm(0) = 0
             Rpm(Form1.NrIgnPointsMap1.Value + 1) = RpmMaxChart + 500
@@ -197,10 +178,8 @@ Module ChartMode
                 .AxisX.Maximum = RpmMaxChart + 500
             End With
 
-            CurMap = Form1.Ign1Angle
             For i = 1 To Form1.NrIgnPointsMap1.Value
-                Numeric_X = CurMap.Angle(i)
-                Angle(i) = Numeric_X.Value
+                Angle(i) = Form1.Ign1Angle.Angle(i).Value
             Next
             Angle(0) = Angle(1)
             Angle(Form1.NrIgnPointsMap1.Value + 1) = Angle(Form1.NrIgnPointsMap1.Value)

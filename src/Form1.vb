@@ -596,16 +596,16 @@ Partial Public Class Form1
         ' value of 15 disables none.
         For i = NrOfControls + 1 To max Step -1
             If i < NrOfControls + 1 Then
-                CType(Ign1Rpm.Rpm(i), NumericUpDown).Enabled = False
-                CType(Ign1Angle.Angle(i), NumericUpDown).Enabled = False
+                Ign1Rpm.Rpm(i).Enabled = False
+                Ign1Angle.Angle(i).Enabled = False
             End If
         Next i
 
         ' Points 1 to the chosen count are enabled. Together with the loop above, exactly the
         ' first Value points stay editable.
         For i = 1 To CInt(NrIgnPointsMap1.Value)
-            CType(Ign1Rpm.Rpm(i), NumericUpDown).Enabled = True
-            CType(Ign1Angle.Angle(i), NumericUpDown).Enabled = True
+            Ign1Rpm.Rpm(i).Enabled = True
+            Ign1Angle.Angle(i).Enabled = True
         Next i
 
         DrawIgnChart()
@@ -619,14 +619,14 @@ Partial Public Class Form1
         Dim i As Integer
         For i = NrOfControls + 1 To max Step -1
             If i < NrOfControls + 1 Then
-                CType(Ign2Rpm.Rpm(i), NumericUpDown).Enabled = False
-                CType(Ign2Angle.Angle(i), NumericUpDown).Enabled = False
+                Ign2Rpm.Rpm(i).Enabled = False
+                Ign2Angle.Angle(i).Enabled = False
             End If
         Next i
 
         For i = 1 To CInt(NrIgnPointsMap2.Value)
-            CType(Ign2Rpm.Rpm(i), NumericUpDown).Enabled = True
-            CType(Ign2Angle.Angle(i), NumericUpDown).Enabled = True
+            Ign2Rpm.Rpm(i).Enabled = True
+            Ign2Angle.Angle(i).Enabled = True
         Next i
         DrawIgnChart()
     End Sub

@@ -252,7 +252,6 @@ Module device_mod
         Dim sPosition As UInt32
         Dim sLength As UInt32
         Dim cntItem As Byte
-        Dim ign1AngleNUD As NumericUpDown
 
         dataError = 0
 
@@ -291,8 +290,7 @@ Module device_mod
                 sLength = GetDataLength(avrDataString, sPosition)
                 ' The controls are numbered 1 to 15, while values on a tagged line are counted
                 ' from 0, hence the +1.
-                ign1AngleNUD = .Angle(cntItem + 1)
-                ign1AngleNUD.Value = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
+                .Angle(cntItem + 1).Value = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
             Next cntItem
         End With
 
@@ -300,8 +298,7 @@ Module device_mod
             For cntItem = 0 To 14
                 sPosition = GetDataPosition(avrDataString, "0b:", cntItem)
                 sLength = GetDataLength(avrDataString, sPosition)
-                ign1AngleNUD = .Angle(cntItem + 1)
-                ign1AngleNUD.Value = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
+                .Angle(cntItem + 1).Value = CDbl(avrDataString.Substring(sPosition, sLength)) / 10
             Next cntItem
         End With
 
@@ -309,11 +306,10 @@ Module device_mod
             For cntItem = 0 To 14
                 sPosition = GetDataPosition(avrDataString, "0c:", cntItem)
                 sLength = GetDataLength(avrDataString, sPosition)
-                ign1AngleNUD = .Rpm(cntItem + 1)
                 ' Rpm values are not scaled. Assigning text to NumericUpDown.Value converts it to
                 ' Decimal and raises ArgumentOutOfRangeException if the value lies outside the
                 ' control's Minimum and Maximum.
-                ign1AngleNUD.Value = avrDataString.Substring(sPosition, sLength)
+                .Rpm(cntItem + 1).Value = avrDataString.Substring(sPosition, sLength)
             Next cntItem
         End With
 
@@ -321,8 +317,7 @@ Module device_mod
             For cntItem = 0 To 14
                 sPosition = GetDataPosition(avrDataString, "0d:", cntItem)
                 sLength = GetDataLength(avrDataString, sPosition)
-                ign1AngleNUD = .Rpm(cntItem + 1)
-                ign1AngleNUD.Value = avrDataString.Substring(sPosition, sLength)
+                .Rpm(cntItem + 1).Value = avrDataString.Substring(sPosition, sLength)
             Next cntItem
         End With
 
@@ -448,13 +443,11 @@ Module device_mod
         avrDataString = avrDataString & "09: " & locstr & " " & locstr2 & " " & vbNewLine
 
         Dim item As Byte
-        Dim ign1AngleNUD As NumericUpDown
         With Form1.Ign1Angle
             avrDataString = avrDataString & "0a: "
 
             For item = 1 To 15
-                ign1AngleNUD = .Angle(item)
-                locInt = ign1AngleNUD.Value * 10
+                locInt = .Angle(item).Value * 10
                 locstr = locInt
                 avrDataString = avrDataString & locstr & " "
             Next item
@@ -465,8 +458,7 @@ Module device_mod
             avrDataString = avrDataString & "0b: "
 
             For item = 1 To 15
-                ign1AngleNUD = .Angle(item)
-                locInt = ign1AngleNUD.Value * 10
+                locInt = .Angle(item).Value * 10
                 locstr = locInt
                 avrDataString = avrDataString & locstr & " "
             Next item
@@ -477,8 +469,7 @@ Module device_mod
             avrDataString = avrDataString & "0c: "
 
             For item = 1 To 15
-                ign1AngleNUD = .Rpm(item)
-                avrDataString = avrDataString & ign1AngleNUD.Value.ToString & " "
+                avrDataString = avrDataString & .Rpm(item).Value.ToString & " "
             Next item
             avrDataString = avrDataString & vbNewLine
         End With
@@ -487,8 +478,7 @@ Module device_mod
             avrDataString = avrDataString & "0d: "
 
             For item = 1 To 15
-                ign1AngleNUD = .Rpm(item)
-                avrDataString = avrDataString & ign1AngleNUD.Value.ToString & " "
+                avrDataString = avrDataString & .Rpm(item).Value.ToString & " "
             Next item
             avrDataString = avrDataString & vbNewLine
         End With
@@ -810,17 +800,14 @@ Module device_mod
     ''' </summary>
     Public Function ControlRpmPointsMap1()
         Dim item As Byte
-        Dim NUD As NumericUpDown
         Dim rpm1, rpm2 As Integer
         Dim result As Byte
 
         result = 0
         With Form1.Ign1Rpm
             For item = 1 To CByte(Form1.NrIgnPointsMap1.Value - 1)
-                NUD = .Rpm(item)
-                rpm1 = NUD.Value
-                NUD = .Rpm(item + 1)
-                rpm2 = NUD.Value
+                rpm1 = .Rpm(item).Value
+                rpm2 = .Rpm(item + 1).Value
                 If rpm1 >= rpm2 Then
                     result = 1
                     Exit For
@@ -836,17 +823,14 @@ Module device_mod
     ''' </summary>
     Public Function ControlRpmPointsMap2()
         Dim item As Byte
-        Dim NUD As NumericUpDown
         Dim rpm1, rpm2 As Integer
         Dim result As Byte
 
         result = 0
         With Form1.Ign2Rpm
             For item = 1 To CByte(Form1.NrIgnPointsMap2.Value - 1)
-                NUD = .Rpm(item)
-                rpm1 = NUD.Value
-                NUD = .Rpm(item + 1)
-                rpm2 = NUD.Value
+                rpm1 = .Rpm(item).Value
+                rpm2 = .Rpm(item + 1).Value
                 If rpm1 >= rpm2 Then
                     result = 1
                     Exit For
