@@ -68,7 +68,7 @@ Partial Public Class Form1
         Ign1Angle = MapControlMod.CreateMapLine("angle", GroupBoxIgnMap1, OFFSET_RPM, LINE_RPM + 18 + 2, NrOfControls)
         ' Setting Value may raise ValueChanged, whose handler indexes Ign1Rpm and Ign1Angle. The
         ' map lines must therefore be created before this line.
-        NrIgnPointsMap1.Value = 15 ' over-ruled by sub ShowDataString
+        NrIgnPointsMap1.Value = NrOfControls ' over-ruled by sub ShowDataString
         ' Minimum is raised after Value is set. 15 already satisfies the minimum of 4, so the
         ' value is not clamped.
         NrIgnPointsMap1.Minimum = 4
@@ -79,7 +79,7 @@ Partial Public Class Form1
 
         Ign2Rpm = MapControlMod.CreateMapLine("rpm", GroupBoxIgnMap2, OFFSET_RPM, LINE_RPM, NrOfControls)
         Ign2Angle = MapControlMod.CreateMapLine("angle", GroupBoxIgnMap2, OFFSET_RPM, LINE_RPM + 18 + 2, NrOfControls)
-        NrIgnPointsMap2.Value = 15 ' over-ruled by sub ShowDataString
+        NrIgnPointsMap2.Value = NrOfControls ' over-ruled by sub ShowDataString
         NrIgnPointsMap2.Minimum = 4
 
 
@@ -206,7 +206,7 @@ Partial Public Class Form1
 
         ' Only data whose "00:" field equals the supported device text is accepted. Otherwise
         ' nothing on the form changes.
-        If device_mod.avrDataString.Substring(Position, Length) <> "PSR-B10T" Then
+        If device_mod.avrDataString.Substring(Position, Length) <> DEVICE_NAME Then
             MsgBox("Incompatible data!", MsgBoxStyle.OkOnly, "Error!")
             Exit Sub
         End If
@@ -534,12 +534,12 @@ Partial Public Class Form1
                 TextBoxAVRconnect.BackColor = Color.SkyBlue
                 ' This device text must match the one checked when a file is opened. Any other
                 ' text shows "not supported" and keeps Read and Program disabled.
-                If AvrDeviceVerTxt = "PSR-B10T" Then
+                If AvrDeviceVerTxt = DEVICE_NAME Then
                     TextBoxAVRconnect.Text = AvrDeviceVerTxt
                     ButtonRead.Enabled = True
                     ButtonProgram.Enabled = True
                 End If
-                If AvrDeviceVerTxt <> "PSR-B10T" Then
+                If AvrDeviceVerTxt <> DEVICE_NAME Then
                     TextBoxAVRconnect.Text = "not supported"
                     ButtonRead.Enabled = False
                     ButtonProgram.Enabled = False
