@@ -68,7 +68,7 @@ Module device_mod
         ' raise ArgumentOutOfRangeException.
         Dim locString As String
         Dim item As Byte
-        Dim decStr, hexStr As String
+        Dim decStr, decStr2 As String
         Dim pos, length As Integer
 
         pos = 0
@@ -111,11 +111,11 @@ Module device_mod
         decStr = ConvertStrToDec(StringIn.Substring(pos, length))
 
         pos = pos + length : length = 2
-        hexStr = ConvertStrToDec(StringIn.Substring(pos, length))
+        decStr2 = ConvertStrToDec(StringIn.Substring(pos, length))
 
         ' Both point counts of field 09 are one byte each and share one line, so ShowDataString
         ' and ConvertAvrStringToEepData read them as values 0 and 1 of that tag.
-        locString = locString & "09: " & decStr & " " & hexStr & " " & vbNewLine
+        locString = locString & "09: " & decStr & " " & decStr2 & " " & vbNewLine
 
         'Map1 angles
         locString = locString & "0a: "
@@ -200,9 +200,9 @@ Module device_mod
         decStr = Convert16StrToDec(StringIn.Substring(pos, length))
 
         pos = pos + length : length = 4
-        hexStr = Convert16StrToDec(StringIn.Substring(pos, length))
+        decStr2 = Convert16StrToDec(StringIn.Substring(pos, length))
 
-        locString = locString & "16: " & decStr & " " & hexStr & " " & vbNewLine
+        locString = locString & "16: " & decStr & " " & decStr2 & " " & vbNewLine
 
         pos = pos + length : length = 2
         decStr = ConvertStrToDec(StringIn.Substring(pos, length))
@@ -218,9 +218,9 @@ Module device_mod
         decStr = Convert16StrToDec(StringIn.Substring(pos, length))
 
         pos = pos + length : length = 4
-        hexStr = Convert16StrToDec(StringIn.Substring(pos, length))
+        decStr2 = Convert16StrToDec(StringIn.Substring(pos, length))
 
-        locString = locString & "19: " & decStr & " " & hexStr & " " & vbNewLine
+        locString = locString & "19: " & decStr & " " & decStr2 & " " & vbNewLine
 
         pos = pos + length : length = 2
         decStr = ConvertStrToDec(StringIn.Substring(pos, length))
